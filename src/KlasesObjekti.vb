@@ -1,6 +1,6 @@
 Public Class Hero
 
-    Private bmpHero As Bitmap = New Bitmap(".../Images/bear.png")
+    Private bmpHero As Bitmap = New Bitmap("../Images/bear.png")
     Private intHP As Integer = 200
     Private blnInvincible As Boolean = False
     Private shtAttack As Short = 50
@@ -385,7 +385,7 @@ Public Class Enemy
 
 
     Public Sub Mushroom()
-        bmpEnemy = New Bitmap(".../Images/Shroom.png")
+        bmpEnemy = New Bitmap("../Images/shroom.png")
         strName = "Mushroom"
         shtHP = 50
         shtAttack = 15
@@ -402,7 +402,7 @@ Public Class Enemy
         intPoints = 50
     End Sub
     Public Sub Llama()
-        bmpEnemy = New Bitmap(".../Images/Llama.png")
+        bmpEnemy = New Bitmap("../Images/Llama.png")
         strName = "Llama"
         shtHP = 50
         shtAttack = 10
@@ -416,7 +416,7 @@ Public Class Enemy
         shtH = (bmpEnemy.Height / 4)
         blnLiving = False
         blnAttacking = False
-        bmpProjectile = New Bitmap(".../Images/Projectile.png")
+        bmpProjectile = New Bitmap("../Images/Projectile.png")
         ' The projectile sheet is 7 frames by 2 rows. A frame wider or taller than 255 px
         ' overflows the Byte conversion and throws OverflowException.
         bytProjectileW = bmpProjectile.Width / 7
@@ -428,7 +428,7 @@ Public Class Enemy
     ''' instance.
     ''' </summary>
     Public Sub Dragon()
-        bmpEnemy = New Bitmap(".../Images/shroom.png")
+        bmpEnemy = New Bitmap("../Images/shroom.png")
         strName = "Dragon"
         shtHP = 1000
         shtAttack = 35

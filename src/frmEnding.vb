@@ -9,7 +9,7 @@ Public Class frmEnding
         'uses the graphics class to draw images on the form
         Dim g As Graphics = pnlEnding.CreateGraphics()
         'uses the bitmap object for the image
-        Dim ImageFile As New Bitmap("...\Images\credits.png")
+        Dim ImageFile As New Bitmap("../Images/credits.png")
         'formats the image and the timing for when the image will show until the application closes
         Thread.Sleep(5000)
         ' Drawn once rather than in Paint, so a repaint erases it.

@@ -21,17 +21,17 @@ Public Class frmGame
     ''' The bitmaps are loaded when the form is constructed, relative to the current working
     ''' directory rather than StartupPath. A missing file throws at that point.
     ''' </summary>
-    Dim bmpBG As New Bitmap("..\Images\Background.png")
-    Dim bmpTree As New Bitmap("..\Images\Tree.png")
-    Dim bmpGrassBack As New Bitmap("..\Images\Grass-Back.png")
-    Dim bmpGrass As New Bitmap("..\Images\Grass.png")
-    Dim bmpWalkWay As New Bitmap("..\Images\WalkWay.png")
-    Dim bmpGrassFront As New Bitmap("..\Images\Grass-Front.png")
-    Dim bmpStone As New Bitmap("..\Images\Stone.png")
-    Dim bmpHero As New Bitmap("..\Images\bear.png")
-    Dim bmpMushroom As New Bitmap("..\Images\shroom.png")
-    Dim bmpLlama As New Bitmap("..\Images\Llama.png")
-    Dim bmpProjectile As New Bitmap("..\Images\Projectile.png")
+    Dim bmpBG As New Bitmap("../Images/Background.png")
+    Dim bmpTree As New Bitmap("../Images/Tree.png")
+    Dim bmpGrassBack As New Bitmap("../Images/Grass-Back.png")
+    Dim bmpGrass As New Bitmap("../Images/Grass.png")
+    Dim bmpWalkWay As New Bitmap("../Images/WalkWay.png")
+    Dim bmpGrassFront As New Bitmap("../Images/Grass-Front.png")
+    Dim bmpStone As New Bitmap("../Images/Stone.png")
+    Dim bmpHero As New Bitmap("../Images/bear.png")
+    Dim bmpMushroom As New Bitmap("../Images/shroom.png")
+    Dim bmpLlama As New Bitmap("../Images/Llama.png")
+    Dim bmpProjectile As New Bitmap("../Images/Projectile.png")
 
     ''' <summary>
     ''' StartupPath must end in "Release". Load trims those 7 characters and appends Sounds\, so
