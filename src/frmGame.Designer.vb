@@ -351,6 +351,7 @@ Partial Class frmGame
         '
         'Button1
         '
+        Me.Button1.BackColor = System.Drawing.SystemColors.Control
         Me.Button1.Dock = System.Windows.Forms.DockStyle.Right
         Me.Button1.Location = New System.Drawing.Point(415, 13)
         Me.Button1.Name = "Button1"

@@ -206,6 +206,7 @@ Public Class frmGame
         Do
             Button1.Enabled = False
             Button1.Visible = False
+            Me.Focus()
             lblHealthBar.Visible = True
             lblHealthBorder.Visible = True
             lblTimer.Visible = True
