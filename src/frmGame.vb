@@ -314,6 +314,7 @@ Public Class frmGame
                     ' what lets KeyDown, KeyUp and timeGame_Tick run. Without it no input arrives
                     ' and the timer never fires, so the loop could only end by winning.
                     Application.DoEvents()
+                    If IsDisposed Then Exit Do
                     timeMove += 1
 
                     'Shows Movement
