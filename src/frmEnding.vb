@@ -14,6 +14,7 @@ Public Class frmEnding
         Thread.Sleep(5000)
         ' Drawn once rather than in Paint, so a repaint erases it.
         g.DrawImageUnscaled(ImageFile, 0, 0)
+        pnlEnding.Refresh()
         Thread.Sleep(5000)
         Me.Close()
     End Sub

@@ -287,6 +287,7 @@ Partial Class frmGame
         Me.lblRound.Size = New System.Drawing.Size(107, 17)
         Me.lblRound.TabIndex = 5
         Me.lblRound.Text = "Round : 1 of 10"
+        Me.lblRound.UseCompatibleTextRendering = True
         Me.lblRound.Visible = False
         '
         'lblPoints
@@ -347,6 +348,7 @@ Partial Class frmGame
         Me.lblHealth.Size = New System.Drawing.Size(87, 17)
         Me.lblHealth.TabIndex = 1
         Me.lblHealth.Text = "Health : 200"
+        Me.lblHealth.UseCompatibleTextRendering = True
         Me.lblHealth.Visible = False
         '
         'Button1
