@@ -474,7 +474,7 @@ Public Class Enemy
         ' call. This writes the field directly, so the reset at Range does not apply here.
         shtProjMove = shtProjMove + bytProjSpeed
     End Function
-    Public Sub Attack(ByRef Hero As Hero)
+    Public Function Attack(ByRef Hero As Hero) As Boolean
         Dim blnAttack As Boolean = False
         ' Nothing is evaluated unless Spot has set Spotted and the caller has set AttackBoolean.
         If blnSpotted = True Then
@@ -506,7 +506,8 @@ Public Class Enemy
                 End If
             End If
         End If
-    End Sub
+        Return blnAttack
+    End Function
 
     Public Function Left(ByRef Hero As Hero) As Boolean
         ' Compares horizontal centres. Width / 2 is a Double, so odd widths are not truncated. A

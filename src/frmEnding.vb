@@ -16,6 +16,8 @@ Public Class frmEnding
         g.DrawImageUnscaled(ImageFile, 0, 0)
         pnlEnding.Refresh()
         Thread.Sleep(5000)
+        g.Dispose()
+        ImageFile.Dispose()
         Me.Close()
     End Sub
 End Class

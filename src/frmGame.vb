@@ -45,10 +45,10 @@ Public Class frmGame
         blnCheckSwipe As Boolean = False, blnDamage As Boolean = False, blnAttackLeft As Boolean = False
     ''' <summary>
     ''' cshtPlane is the ground line Y. clngLvlDist is the scroll distance for a round and grows 15%
-    ''' after each one: 8000, 9200, 10580 ... 28144, then 32366 after the tenth. Short holds at most
-    ''' 32767.
+    ''' after each one: 8000, 9200, 10580 ... 28144, then 32366 after the tenth, and on from there
+    ''' when the rounds start again.
     ''' </summary>
-    Dim cshtPlane As Short = 275, cshtBackPlane As Short = cshtPlane + 15, clngLvlDist As Short = 8000
+    Dim cshtPlane As Short = 275, cshtBackPlane As Short = cshtPlane + 15, clngLvlDist As Long = 8000
     Dim cintWalkDist As Short = 0, cshtRound As Short = 1
     ''' <summary>
     ''' Both values are in timer ticks. timeGame sets no Interval, so the WinForms default of 100 ms
@@ -216,7 +216,7 @@ Public Class frmGame
 
             For intRound As Integer = 1 To 10
 
-                Dim worldX As Short = 0
+                Dim worldX As Integer = 0
 
 
                 Dim lvlX As Integer = 0, enemyKill As Integer = 0, lvl As Short = 1
@@ -314,7 +314,12 @@ Public Class frmGame
                     ' what lets KeyDown, KeyUp and timeGame_Tick run. Without it no input arrives
                     ' and the timer never fires, so the loop could only end by winning.
                     Application.DoEvents()
-                    If IsDisposed Then Exit Do
+                    If IsDisposed Then
+                        ' The time-out closes the form from inside DoEvents, where the program's
+                        ' own exit is lost, so it ends here.
+                        Application.Exit()
+                        Exit Do
+                    End If
                     timeMove += 1
 
                     'Shows Movement
@@ -679,9 +684,10 @@ Public Class frmGame
                         'BG change once by the first image width ends
                         If lvlX >= bmpBG.Width - pnlGame.Width Then
                             ' lvlX counts background steps, one per scroll step. The background
-                            ' transform resets once the background has moved by its width minus
-                            ' the panel width.
+                            ' transform resets, and the count starts again, once the background
+                            ' has moved by its width minus the panel width.
                             graBG.ResetTransform()
+                            lvlX = 0
                         End If
 
                         'Checks win
@@ -762,7 +768,7 @@ Public Class frmGame
                         Next
                         For j As Integer = 0 To lvl
                             'Enemy Contact
-                            If enemy(j).Living Then
+                            If enemy(j).Living And Not blnDamage Then
                                 Select Case fCollision(intEnemyX, hero.Y, hero.Width, hero.Height, enemy(j).X, enemy(j).Y, enemy(j).Width, enemy(j).Height)
                                     Case 0
                                         'No Collision
@@ -1074,7 +1080,7 @@ Public Class frmGame
                                     End If
                                 Next
                                 'Llama spawn
-                            ElseIf randomizer < 0.1 Then
+                            ElseIf randomizer < 1 Then
                                 For k As Integer = 0 To lvl
                                     If enemy(k).Living = False Then
                                         enemy(k).X = shtStoneX(j) + Int(Rnd() * (shtStoneW - enemy(k).Width))
@@ -1263,7 +1269,8 @@ Public Class frmGame
 
             Next
             ' The Do loop has no condition. After the ending form is shown, the ten rounds start
-            ' again; only the death branch leaves the loop.
+            ' again; only death and the time-out leave the loop.
+            If Ending.IsDisposed Then Ending = New frmEnding
             Ending.Show()
         Loop
     End Sub

@@ -59,6 +59,25 @@ Public Class KlasesObjektiTests
     End Sub
 
     <Fact>
+    Public Sub MushroomAttackHitsASpottedHeroWithinItsReachOnly()
+        Dim Shroom As New Enemy
+        Shroom.Mushroom()
+        Shroom.X = 400
+        Shroom.Y = 275 - Shroom.Height - 5
+        Dim Bear As New Hero
+        ' The reach is Range (50) beyond the mushroom's 400 to 450 span, and only once Spot has
+        ' seen the hero and AttackBoolean is set.
+        Bear.X = 500
+        Assert.False(Shroom.Attack(Bear))
+        Shroom.Spot(Bear)
+        Assert.False(Shroom.Attack(Bear))
+        Shroom.AttackBoolean = True
+        Assert.True(Shroom.Attack(Bear))
+        Bear.X = 501
+        Assert.False(Shroom.Attack(Bear))
+    End Sub
+
+    <Fact>
     Public Sub ProjectileHitsInItsBoxToTheLeftAndMovesOnAfterEachTest()
         Dim Spitter As Enemy = Llama()
         Dim Bear As New Hero
