@@ -5,7 +5,7 @@ Public Class frmEnding
     ''' Runs once, on first display; both five-second sleeps hold the UI thread, so the form neither
     ''' responds nor repaints, save the panel's one Refresh that shows the credits between them.
     ''' </summary>
-    Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub frmEnding_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         'uses the graphics class to draw images on the form
         Dim g As Graphics = pnlEnding.CreateGraphics()
         'uses the bitmap object for the image
