@@ -229,13 +229,13 @@ Public Class frmGame
 
 
                 'Instantiates enemies - outside random generator so they don't get relocated in every loop
-                Dim mushroom(lvl) As Enemy, enemy(lvl) As Enemy
+                Dim mushroom(lvl) As Enemy, llama(lvl) As Enemy
 
                 ' Each array runs 0 To lvl, with one slot per enemy of that kind. Spawns only take
                 ' a slot whose Living is False.
                 Dim aryMushX(lvl) As Short, aryMushY(lvl) As Short
                 Dim aryLlamaX(lvl) As Short, aryLlamaY(lvl) As Short
-                Dim aryEnemBool(lvl) As Boolean
+                Dim aryLlamaLeft(lvl) As Boolean
 
                 'Rate of movements - projectile
                 Dim shtShroomMovement As Short = 7
@@ -268,8 +268,8 @@ Public Class frmGame
                     mushroom(k) = New Enemy
                     mushroom(k).Mushroom()
 
-                    enemy(k) = New Enemy
-                    enemy(k).Llama()
+                    llama(k) = New Enemy
+                    llama(k).Llama()
                 Next
 
 
@@ -546,15 +546,15 @@ Public Class frmGame
 
                                     End Select
                                 End If
-                                If enemy(i).Living Then
-                                    Select Case fCollision(shtCheckSwipeX, hero.Y + 20, hero.Range + 10, hero.Height - 50, enemy(i).X, enemy(i).Y, enemy(i).Width, enemy(i).Height)
+                                If llama(i).Living Then
+                                    Select Case fCollision(shtCheckSwipeX, hero.Y + 20, hero.Range + 10, hero.Height - 50, llama(i).X, llama(i).Y, llama(i).Width, llama(i).Height)
                                         Case 0
                                             'No Collision
                                         Case 1
                                             'Left
-                                            enemy(i).Living = False
-                                            enemy(i).AttackStall = 0
-                                            point += enemy(i).Points
+                                            llama(i).Living = False
+                                            llama(i).AttackStall = 0
+                                            point += llama(i).Points
 
                                             If wmpEnemyHurt0.playState <> WMPLib.WMPPlayState.wmppsPlaying Then
                                                 wmpEnemyHurt0.Ctlcontrols.play()
@@ -564,9 +564,9 @@ Public Class frmGame
 
                                         Case 2
                                             'Right
-                                            enemy(i).Living = False
-                                            enemy(i).AttackStall = 0
-                                            point += enemy(i).Points
+                                            llama(i).Living = False
+                                            llama(i).AttackStall = 0
+                                            point += llama(i).Points
 
                                             If wmpEnemyHurt0.playState <> WMPLib.WMPPlayState.wmppsPlaying Then
                                                 wmpEnemyHurt0.Ctlcontrols.play()
@@ -617,12 +617,12 @@ Public Class frmGame
                                 'Llama spawn
                             ElseIf randomizer < 1 Then
                                 For k As Integer = 0 To lvl
-                                    If enemy(k).Living = False Then
+                                    If llama(k).Living = False Then
                                         ' Llamas are placed beyond the last stone, plus another
                                         ' 600 to 1199 px.
-                                        enemy(k).X = shtStoneX(cshtStoneAmount) + Int(Rnd() * pnlGame.Width + pnlGame.Width)
-                                        enemy(k).Y = (cshtPlane - enemy(k).Height) - 4
-                                        enemy(k).Living = True
+                                        llama(k).X = shtStoneX(cshtStoneAmount) + Int(Rnd() * pnlGame.Width + pnlGame.Width)
+                                        llama(k).Y = (cshtPlane - llama(k).Height) - 4
+                                        llama(k).Living = True
                                         Exit For
                                     End If
                                 Next
@@ -649,8 +649,8 @@ Public Class frmGame
                             If mushroom(j).Living Then
                                 mushroom(j).X += shtBgWorldMovement
                             End If
-                            If enemy(j).Living Then
-                                enemy(j).X += shtBgWorldMovement
+                            If llama(j).Living Then
+                                llama(j).X += shtBgWorldMovement
                             End If
                         Next
                         'Stone movement
@@ -768,8 +768,8 @@ Public Class frmGame
                         Next
                         For j As Integer = 0 To lvl
                             'Enemy Contact
-                            If enemy(j).Living And Not blnDamage Then
-                                Select Case fCollision(intEnemyX, hero.Y, hero.Width, hero.Height, enemy(j).X, enemy(j).Y, enemy(j).Width, enemy(j).Height)
+                            If llama(j).Living And Not blnDamage Then
+                                Select Case fCollision(intEnemyX, hero.Y, hero.Width, hero.Height, llama(j).X, llama(j).Y, llama(j).Width, llama(j).Height)
                                     Case 0
                                         'No Collision
                                         intDirection = 0
@@ -781,7 +781,7 @@ Public Class frmGame
                                         blnJump = True
 
                                         blnDamage = True
-                                        hero.HP -= enemy(j).Power
+                                        hero.HP -= llama(j).Power
                                         blnAttack = False
                                         j = lvl
                                     Case 2
@@ -792,7 +792,7 @@ Public Class frmGame
                                         blnJump = True
 
                                         blnDamage = True
-                                        hero.HP -= enemy(j).Power
+                                        hero.HP -= llama(j).Power
                                         blnAttack = False
                                         j = lvl
                                 End Select
@@ -872,30 +872,30 @@ Public Class frmGame
                     Next
                     'Llama
                     For j As Integer = 0 To lvl
-                        If enemy(j).Living Then
-                            enemy(j).Spot(hero)
+                        If llama(j).Living Then
+                            llama(j).Spot(hero)
                             'Attacks if in line of sight
-                            If enemy(j).Spotted Then
-                                enemy(j).AttackBoolean = True
+                            If llama(j).Spotted Then
+                                llama(j).AttackBoolean = True
                             End If
 
-                            If enemy(j).AttackBoolean = True Then
+                            If llama(j).AttackBoolean = True Then
                                 ' Facing is latched only in the first three frames of a cycle
-                                ' (stall 0 to 2), so a llama does not turn mid-attack. aryEnemBool
+                                ' (stall 0 to 2), so a llama does not turn mid-attack. aryLlamaLeft
                                 ' True means the shot travels toward lower X.
-                                If enemy(j).AttackStall <= 2 Then
-                                    If enemy(j).Left(hero) Then
+                                If llama(j).AttackStall <= 2 Then
+                                    If llama(j).Left(hero) Then
                                         'Determines left of right
-                                        aryLlamaY(j) = enemy(j).Height * 2
-                                        aryEnemBool(j) = True
+                                        aryLlamaY(j) = llama(j).Height * 2
+                                        aryLlamaLeft(j) = True
                                     Else
                                         'Determines left of right
-                                        aryLlamaY(j) = enemy(j).Height * 3
-                                        aryEnemBool(j) = False
+                                        aryLlamaY(j) = llama(j).Height * 3
+                                        aryLlamaLeft(j) = False
                                     End If
                                 End If
 
-                                enemy(j).AttackStall += 1
+                                llama(j).AttackStall += 1
                                 'After cocked
                                 If timeMove Mod 12 = 0 Then
                                     'If at end (3/5 of the way; uses layers)
@@ -917,18 +917,18 @@ Public Class frmGame
                                         End If
 
                                         'if frame 4 (3/5 of the way without layers!)
-                                        enemy(j).FireBoolean = True
+                                        llama(j).FireBoolean = True
                                         ' Each shot picks one of the first six of seven projectile
                                         ' cells at random; Int(Rnd() * 6) gives 0 to 5.
                                         shtProjectileX(j) = Int(Rnd() * (shtShroomMovement - 1)) * shtShroomWidth
-                                        If aryEnemBool(j) Then
+                                        If aryLlamaLeft(j) Then
                                             shtProjectileY(j) = 0
                                         Else
                                             shtProjectileY(j) = shtShroomWidth
                                         End If
                                     Else
                                         'if cocking
-                                        If enemy(j).AttackStall < 40 Then
+                                        If llama(j).AttackStall < 40 Then
                                             aryLlamaX(j) += Int((bmpLlama.Width) / 5)
 
                                         End If
@@ -936,12 +936,12 @@ Public Class frmGame
                                 End If
                             End If
 
-                            If enemy(j).FireBoolean Then
+                            If llama(j).FireBoolean Then
                                 ' A hit ends both the shot and the attack cycle at once. The
                                 ' knockback direction follows the shot's direction.
-                                If enemy(j).Projectile(hero, aryEnemBool(j)) Then
+                                If llama(j).Projectile(hero, aryLlamaLeft(j)) Then
                                     'Hit
-                                    If aryEnemBool(j) Then
+                                    If aryLlamaLeft(j) Then
                                         intDirection = -1
                                     Else
                                         intDirection = 1
@@ -951,36 +951,36 @@ Public Class frmGame
                                     blnJump = True
 
                                     blnDamage = True
-                                    hero.HP -= enemy(j).Power
+                                    hero.HP -= llama(j).Power
                                     blnAttack = False
-                                    enemy(j).AttackBoolean = False
-                                    enemy(j).FireBoolean = False
-                                    enemy(j).ProjectileMovement = 0
-                                    enemy(j).AttackStall = 0
+                                    llama(j).AttackBoolean = False
+                                    llama(j).FireBoolean = False
+                                    llama(j).ProjectileMovement = 0
+                                    llama(j).AttackStall = 0
                                 End If
                                 ' A shot that travels Range px without a hit is dropped.
-                                If enemy(j).ProjectileMovement >= enemy(j).Range Then
-                                    enemy(j).AttackBoolean = False
-                                    enemy(j).FireBoolean = False
-                                    enemy(j).ProjectileMovement = 0
-                                    enemy(j).AttackStall = 0
+                                If llama(j).ProjectileMovement >= llama(j).Range Then
+                                    llama(j).AttackBoolean = False
+                                    llama(j).FireBoolean = False
+                                    llama(j).ProjectileMovement = 0
+                                    llama(j).AttackStall = 0
                                 End If
                             End If
                             ' The stall counter wraps at AttackRate. The llama only stays in
                             ' attack mode if it still sees the hero.
-                            If enemy(j).AttackStall >= enemy(j).AttackRate Then
-                                enemy(j).AttackStall = 0
+                            If llama(j).AttackStall >= llama(j).AttackRate Then
+                                llama(j).AttackStall = 0
                                 'Reset enemy to 'waiting' state
-                                If enemy(j).Spotted = False Then
-                                    enemy(j).AttackBoolean = False
+                                If llama(j).Spotted = False Then
+                                    llama(j).AttackBoolean = False
                                 End If
                             End If
-                        ElseIf enemy(j).Living = False Then
+                        ElseIf llama(j).Living = False Then
                             ' Dead slots are cleared so that a respawned llama starts idle.
-                            enemy(j).AttackBoolean = False
-                            enemy(j).FireBoolean = False
-                            enemy(j).ProjectileMovement = 0
-                            enemy(j).AttackStall = 0
+                            llama(j).AttackBoolean = False
+                            llama(j).FireBoolean = False
+                            llama(j).ProjectileMovement = 0
+                            llama(j).AttackStall = 0
                         End If
                     Next
 
@@ -1082,10 +1082,10 @@ Public Class frmGame
                                 'Llama spawn
                             ElseIf randomizer < 1 Then
                                 For k As Integer = 0 To lvl
-                                    If enemy(k).Living = False Then
-                                        enemy(k).X = shtStoneX(j) + Int(Rnd() * (shtStoneW - enemy(k).Width))
-                                        enemy(k).Y = (cshtPlane - enemy(k).Height) - shtStoneH
-                                        enemy(k).Living = True
+                                    If llama(k).Living = False Then
+                                        llama(k).X = shtStoneX(j) + Int(Rnd() * (shtStoneW - llama(k).Width))
+                                        llama(k).Y = (cshtPlane - llama(k).Height) - shtStoneH
+                                        llama(k).Living = True
                                         Exit For
                                     End If
                                 Next
@@ -1170,40 +1170,40 @@ Public Class frmGame
 
                         End If
                         'Llama
-                        If enemy(j).Living Then
-                            If enemy(j).Spotted = False And enemy(j).AttackBoolean = False Then
-                                If enemy(j).Left(hero) Then
+                        If llama(j).Living Then
+                            If llama(j).Spotted = False And llama(j).AttackBoolean = False Then
+                                If llama(j).Left(hero) Then
                                     'Determines left of right
                                     aryLlamaY(j) = 0
                                     aryLlamaX(j) = 0
                                 Else
                                     'Determines left of right
-                                    aryLlamaY(j) = enemy(j).Height
-                                    aryLlamaX(j) = enemy(j).Height
+                                    aryLlamaY(j) = llama(j).Height
+                                    aryLlamaX(j) = llama(j).Height
                                 End If
                             End If
 
 
-                            Dim rectLlama As Rectangle = New Rectangle(aryLlamaX(j), aryLlamaY(j), enemy(j).Width, enemy(j).Height)
-                            graLlama.DrawImage(bmpLlama, enemy(j).X, enemy(j).Y, rectLlama, GraphicsUnit.Pixel)
+                            Dim rectLlama As Rectangle = New Rectangle(aryLlamaX(j), aryLlamaY(j), llama(j).Width, llama(j).Height)
+                            graLlama.DrawImage(bmpLlama, llama(j).X, llama(j).Y, rectLlama, GraphicsUnit.Pixel)
 
-                            If enemy(j).FireBoolean Then
-                                If aryEnemBool(j) Then
+                            If llama(j).FireBoolean Then
+                                If aryLlamaLeft(j) Then
                                     ' Left-travelling shots start at the llama's left edge and
                                     ' move left by ProjectileMovement. Other shots start at the
                                     ' right edge.
-                                    shtProjectileXX = enemy(j).X - enemy(j).ProjectileMovement
+                                    shtProjectileXX = llama(j).X - llama(j).ProjectileMovement
                                 Else
-                                    shtProjectileXX = (enemy(j).X + enemy(j).Width) + enemy(j).ProjectileMovement - enemy(j).ProjectileW
+                                    shtProjectileXX = (llama(j).X + llama(j).Width) + llama(j).ProjectileMovement - llama(j).ProjectileW
                                 End If
 
-                                Dim recProjectile As Rectangle = New Rectangle(shtProjectileX(j), shtProjectileY(j), enemy(j).ProjectileW, enemy(j).ProjectileH)
-                                graProjectile.DrawImage(bmpProjectile, shtProjectileXX, enemy(j).Y + 10, recProjectile, GraphicsUnit.Pixel)
+                                Dim recProjectile As Rectangle = New Rectangle(shtProjectileX(j), shtProjectileY(j), llama(j).ProjectileW, llama(j).ProjectileH)
+                                graProjectile.DrawImage(bmpProjectile, shtProjectileXX, llama(j).Y + 10, recProjectile, GraphicsUnit.Pixel)
                             End If
-                            If enemy(j).X + enemy(j).Width < 0 Then
-                                enemy(j).Living = False
-                                enemy(j).AttackStall = 0
-                                enemy(j).AttackBoolean = False
+                            If llama(j).X + llama(j).Width < 0 Then
+                                llama(j).Living = False
+                                llama(j).AttackStall = 0
+                                llama(j).AttackBoolean = False
                             End If
                         End If
                     Next
