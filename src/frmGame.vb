@@ -197,11 +197,10 @@ Public Class frmGame
         Const cshtStoneAmount As Short = 2
         ' Stones sit 5 px above the ground line.
         Dim shtStoneX(cshtStoneAmount) As Short, shtStoneY As Short = cshtPlane - bmpStone.Height - 5, shtStoneW As Short = bmpStone.Width, shtStoneH As Short = bmpStone.Height
-        Dim shtHeroPlaneOffset As Short = 8
+        Dim shtHeroStep As Short = 8
         Const cshtBgW As Short = 600, cshtBGH As Short = 358
         ' bgx is half the panel width (600 / 2 = 300), and the scroll line is measured from it.
-        ' bgh holds the panel width.
-        Dim bgw As Short = bmpBG.Width, bgh As Short = pnlGame.Width, bgx As Short = bgh / 2
+        Dim bgw As Short = bmpBG.Width, pnlW As Short = pnlGame.Width, bgx As Short = pnlW / 2
 
         Do
             Button1.Enabled = False
@@ -238,11 +237,11 @@ Public Class frmGame
                 Dim aryLlamaLeft(lvl) As Boolean
 
                 'Rate of movements - projectile
-                Dim shtShroomMovement As Short = 7
+                Dim shtProjectileCells As Short = 7
                 ' The projectile sheet is cut into 7 equal cells. Both widths are Byte, so they
                 ' must stay under 256.
-                Dim shtShroomWidth As Byte = bmpProjectile.Width / shtShroomMovement
-                Dim shtShroomW As Byte = bmpProjectile.Width / 2
+                Dim bytProjectileCellW As Byte = bmpProjectile.Width / shtProjectileCells
+                Dim bytProjectileHalfW As Byte = bmpProjectile.Width / 2
                 Dim shtProjectileX(lvl) As Short, shtProjectileY(lvl) As Short
 
                 ''''''''''''
@@ -280,7 +279,7 @@ Public Class frmGame
                 ' from 0.66 to 1 spawns a llama. Each roll therefore spawns a mushroom 1.65% and a
                 ' llama 0.85% of the time in round 1, rising to 16.5% and 8.5% in round 10.
                 Dim lvlDist As Integer = 40, randomizer As Double, timeChangeDist As Double = lvlDist / intRound
-                Dim jump As Boolean, jumpV As Integer, gravity As Double = 0.01, dammChanged As Boolean = False
+                Dim jump As Boolean, jumpV As Integer, gravity As Double = 0.01, swipeHits As Boolean = False
 
                 Dim attackFrame As Integer = 0, attack As Boolean = False, shtProjectileXX As Short = 0, intDirection As Integer = 0
                 Dim damageFrame As Byte
@@ -326,7 +325,7 @@ Public Class frmGame
                     If blnDamage = False Then
                         If blnWalkRight Then
                             'move right
-                            hero.X += shtHeroPlaneOffset
+                            hero.X += shtHeroStep
 
                             'walking animation
                             If blnAttack = False Then
@@ -355,7 +354,7 @@ Public Class frmGame
 
                         ElseIf blnWalkLeft Then
                             'move left
-                            hero.X -= shtHeroPlaneOffset
+                            hero.X -= shtHeroStep
 
                             'walking animation
                             If blnAttack = False Then
@@ -465,7 +464,7 @@ Public Class frmGame
                             If shtHeroXMovement >= ((hero.Width + hero.Range) * hero.AttackFrames) Then
                                 shtHeroXMovement = 0
                                 blnAttack = False
-                                dammChanged = False
+                                swipeHits = False
                                 attackFrame = 0
                                 If blnAttackLeft Then
                                     hero.X += hero.Range
@@ -489,10 +488,10 @@ Public Class frmGame
                             End If
                         End If
                         ' Hits only count from the 8th frame of a swing on, so the wind-up does no
-                        ' damage. dammChanged is cleared when the swing ends or when no attack is
+                        ' damage. swipeHits is cleared when the swing ends or when no attack is
                         ' active.
                         If attackFrame > 7 Then
-                            dammChanged = True
+                            swipeHits = True
                         End If
 
                         'Enemy Health
@@ -503,7 +502,7 @@ Public Class frmGame
                         Dim shtCheckSwipeX As Short
                         For i As Integer = 0 To lvl
 
-                            If dammChanged Then
+                            If swipeHits Then
 
                                 If blnAttackLeft Then
                                     shtCheckSwipeX = hero.X - hero.Range + 20
@@ -580,7 +579,7 @@ Public Class frmGame
                         Next
                         blnCheckSwipe = False
                     Else
-                        dammChanged = False
+                        swipeHits = False
                     End If
 
                     'Screen scrolls
@@ -632,17 +631,17 @@ Public Class frmGame
                         End If
 
                         'BG scrolls here
-                        Dim scale As New Drawing2D.Matrix(1, 0, 0, 1, Int(shtBgWorldMovement / cshtMoveDist), 0)
+                        Dim translation As New Drawing2D.Matrix(1, 0, 0, 1, Int(shtBgWorldMovement / cshtMoveDist), 0)
                         ' Each layer has its own Graphics on bmpBuffer so its translation can
                         ' differ from the others. MultiplyTransform adds to the existing
                         ' transform, so the transform itself holds the scroll offset. The
                         ' background moves -1 px per step (-8 / 8) and the grass layers move -8
                         ' px, which gives the parallax.
-                        graBG.MultiplyTransform(scale)
-                        scale = New Drawing2D.Matrix(1, 0, 0, 1, shtBgWorldMovement, 0)
-                        graGrassBack.MultiplyTransform(scale)
-                        graGrass.MultiplyTransform(scale)
-                        graGrassFront.MultiplyTransform(scale)
+                        graBG.MultiplyTransform(translation)
+                        translation = New Drawing2D.Matrix(1, 0, 0, 1, shtBgWorldMovement, 0)
+                        graGrassBack.MultiplyTransform(translation)
+                        graGrass.MultiplyTransform(translation)
+                        graGrassFront.MultiplyTransform(translation)
 
                         'Enemy movement
                         For j As Integer = 0 To lvl
@@ -719,24 +718,24 @@ Public Class frmGame
                     End If
 
 
-                    Dim intEnemyX As Integer
+                    Dim intHeroX As Integer
                     If blnAttackLeft Then
-                        intEnemyX = hero.X + hero.Range
+                        intHeroX = hero.X + hero.Range
                     Else
-                        intEnemyX = hero.X
+                        intHeroX = hero.X
                     End If
 
 
                     If Not blnDamage Then
                         'Enemy Health
                         If blnAttackLeft Then
-                            intEnemyX = hero.X + hero.Range
+                            intHeroX = hero.X + hero.Range
                         Else
-                            intEnemyX = hero.X
+                            intHeroX = hero.X
                         End If
                         For j As Integer = 0 To lvl
                             If mushroom(j).Living Then
-                                Select Case fCollision(intEnemyX, hero.Y, hero.Width, hero.Height, mushroom(j).X, mushroom(j).Y, mushroom(j).Width, mushroom(j).Height)
+                                Select Case fCollision(intHeroX, hero.Y, hero.Width, hero.Height, mushroom(j).X, mushroom(j).Y, mushroom(j).Width, mushroom(j).Height)
                                     Case 0
                                         'No Collision
                                         intDirection = 0
@@ -769,7 +768,7 @@ Public Class frmGame
                         For j As Integer = 0 To lvl
                             'Enemy Contact
                             If llama(j).Living And Not blnDamage Then
-                                Select Case fCollision(intEnemyX, hero.Y, hero.Width, hero.Height, llama(j).X, llama(j).Y, llama(j).Width, llama(j).Height)
+                                Select Case fCollision(intHeroX, hero.Y, hero.Width, hero.Height, llama(j).X, llama(j).Y, llama(j).Width, llama(j).Height)
                                     Case 0
                                         'No Collision
                                         intDirection = 0
@@ -920,11 +919,11 @@ Public Class frmGame
                                         llama(j).FireBoolean = True
                                         ' Each shot picks one of the first six of seven projectile
                                         ' cells at random; Int(Rnd() * 6) gives 0 to 5.
-                                        shtProjectileX(j) = Int(Rnd() * (shtShroomMovement - 1)) * shtShroomWidth
+                                        shtProjectileX(j) = Int(Rnd() * (shtProjectileCells - 1)) * bytProjectileCellW
                                         If aryLlamaLeft(j) Then
                                             shtProjectileY(j) = 0
                                         Else
-                                            shtProjectileY(j) = shtShroomWidth
+                                            shtProjectileY(j) = bytProjectileCellW
                                         End If
                                     Else
                                         'if cocking
@@ -991,7 +990,7 @@ Public Class frmGame
                     ' px of slack on each side. Otherwise, if the hero is falling and its top is
                     ' within a 10 px band of the stone top, it lands on the stone.
                     For j As Integer = 0 To cshtStoneAmount
-                        If ((intEnemyX + hero.Width) - 12 < shtStoneX(j) Or intEnemyX + 12 > shtStoneX(j) + shtStoneW) Then
+                        If ((intHeroX + hero.Width) - 12 < shtStoneX(j) Or intHeroX + 12 > shtStoneX(j) + shtStoneW) Then
                             aryCheckX(j) = True
                         ElseIf ((hero.Y - hero.Height) + 60 >= shtStoneY - shtStoneH And (hero.Y - hero.Height) + 50 <= shtStoneY - shtStoneH) And jump Then
                             ' The standing height on a stone is the ground line minus the hero
