@@ -183,8 +183,6 @@ Public Class frmGame
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Const cshtMoveDist As Short = 8
-        ' This shadows the field of the same name and value.
-        Const cshtPlane As Short = 275
         Dim shtSbstrGrassPlane As Short = cshtPlane + 15
         Const cshtGrassFPlane As Short = 267, cshtGrassBPlane As Short = 250
         Const cshtGrassPosX As Short = 0
